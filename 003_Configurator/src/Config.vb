@@ -1,5 +1,5 @@
 Option Explicit On
-Imports DartCertificate
+Imports RalreTia
 
 Public Class Config
     Public r As DataRow
@@ -101,7 +101,8 @@ Public Class Config
             serversn = CStr(r("ServerCertSerialNumber"))
             serverissuedby = CStr(r("ServerCertIssuedBy"))
             Welcomemsg.Text = CStr(r("welcomemsg"))
-            Authentication.SelectedIndex = CInt(r("AuthenticationLevel"))
+            ' OK_Button_Click stores indices 6, 7 and 8 as the codes 8, 9 and 16.
+            Authentication.SelectedIndex = Array.IndexOf(New String() {"0", "1", "2", "3", "4", "5", "8", "9", "16"}, CStr(r("AuthenticationLevel")))
             LogDir.Text = CStr(r("Logdir"))
             QuitMsg.Text = CStr(r("Quitmessage"))
             MaxIdleTime.Text = CStr(r("MaxIdleTime"))

@@ -262,7 +262,7 @@ Public Class Form1
 
         dr.Item(0) = con.mode
         dr.Item(1) = con.root
-        dr.Item(2) = con.Restarts
+        dr.Item(2) = LCase(con.Restarts)
         If con.RequireClient Then
             dr.Item(3) = "true"
         Else
