@@ -1,6 +1,5 @@
 namespace DartZipLite
 {
-    using System;
     using System.Runtime.InteropServices;
     using System.Threading;
 

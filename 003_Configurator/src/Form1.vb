@@ -209,6 +209,9 @@ Public Class Form1
 
             End If
 
+        Else
+            ' Cancel brings the tray icon back as it was.
+            Me.NotifyIcon2.Visible = True
         End If
 
         End Sub

@@ -70,6 +70,7 @@ Public Class ConfiguratorTests
         Dim saved As String = IO.File.ReadAllText(Folder & "runtime.xml")
         Assert.Empty(Answer(Sub() Items(1).PerformClick(), Sub(c) c.Cancel_Button.PerformClick()))
         Assert.Equal(saved, IO.File.ReadAllText(Folder & "runtime.xml"))
+        Assert.True(form.NotifyIcon2.Visible)
 
         ' OK saves, then the running service is paused and continued on the new row.
         Dim newRootDir As String = NewRoot("B")
