@@ -32,6 +32,7 @@ Public Class Form1
     End Sub
    
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        NotifyIcon2.Visible = False
         If CloseServiceOnExit Then
             If scman.Status = ServiceStatus.Running Then
 
