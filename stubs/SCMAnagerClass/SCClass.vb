@@ -2,7 +2,9 @@
 ' machine lacks. An installed service is kept where Windows keeps it, under
 ' HKLM\SYSTEM\CurrentControlSet\Services\<name> in Mono's registry, and runs under Mono's
 ' mono-service, whose lock file holds the service's pid; pause, continue and stop are the signals
-' mono-service turns into OnPause, OnContinue and OnStop.
+' mono-service turns into OnPause, OnContinue and OnStop. mono-service takes only one of the signals
+' pending when it wakes, so, as the service control manager hands a service one control at a time,
+' each signal is given time to be taken before the next is sent.
 Imports Microsoft.Win32
 
 Public Enum ServiceStatus
@@ -124,6 +126,7 @@ Public Class SCClass
         Dim id As Integer = Pid()
         If id = 0 Then Throw New InvalidOperationException(name & " is not running.")
         Run("kill", "-" & sig & " " & id)
+        Threading.Thread.Sleep(500)
     End Sub
 
     Private Shared Sub Run(ByVal file As String, ByVal args As String)
