@@ -85,6 +85,17 @@ Public Class ConfiguratorTests
     End Sub
 
     <Fact>
+    Public Sub Button1StartsTheServiceFoundByItsDisplayName()
+        Dim port As Integer = FreePort()
+        WriteRunTime(NewRoot("A"), port, 0)
+        InstallService()
+        Answer(Sub() form.Show())
+
+        form.Button1.PerformClick()
+        Assert.Equal("A", Fetch(port))
+    End Sub
+
+    <Fact>
     Public Sub StartUpStoppedThenTheTimerSeesAStartAndStopFromTheMenu()
         WriteRunTime(NewRoot("A"), FreePort(), 0)
         Dim sc As SCClass = InstallService()
