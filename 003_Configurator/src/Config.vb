@@ -73,8 +73,10 @@ Public Class Config
 
 
     Private Sub Config_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any failure, such as a missing column or a DBNull value, ends loading at that field. The
-        ' fields after it keep their designer defaults, and LoadCert is then not reached.
+        ' Any failure, such as a missing column, a DBNull value or an unknown authentication code,
+        ' ends loading at that field. The fields after it keep their designer defaults, and LoadCert
+        ' is then not reached, so the error is shown and OK is disabled to keep those defaults from
+        ' being saved over the stored row.
         Try
             port.Text = CStr(r("Port"))
 
@@ -103,6 +105,7 @@ Public Class Config
             Welcomemsg.Text = CStr(r("welcomemsg"))
             ' OK_Button_Click stores indices 6, 7 and 8 as the codes 8, 9 and 16.
             Authentication.SelectedIndex = Array.IndexOf(New String() {"0", "1", "2", "3", "4", "5", "8", "9", "16"}, CStr(r("AuthenticationLevel")))
+            If Authentication.SelectedIndex < 0 Then Throw New ArgumentOutOfRangeException("AuthenticationLevel")
             LogDir.Text = CStr(r("Logdir"))
             QuitMsg.Text = CStr(r("Quitmessage"))
             MaxIdleTime.Text = CStr(r("MaxIdleTime"))
@@ -129,7 +132,8 @@ Public Class Config
             End If
             LoadCert()
         Catch ex As Exception
-
+            OK_Button.Enabled = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Me.TopLevel = True
 
@@ -175,7 +179,7 @@ Public Class Config
 
     Private Sub RootButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RootButton.Click
         FolderBrowser.ShowNewFolderButton = True
-        FolderBrowser.RootFolder = System.Environment.SpecialFolder.DesktopDirectory
+        FolderBrowser.RootFolder = System.Environment.SpecialFolder.MyComputer
         FolderBrowser.SelectedPath = Rootdir.Text
         If FolderBrowser.ShowDialog = Windows.Forms.DialogResult.OK Then
             Rootdir.Text = FolderBrowser.SelectedPath
@@ -184,7 +188,7 @@ Public Class Config
 
     Private Sub LogButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogButton.Click
         FolderBrowser.ShowNewFolderButton = True
-        FolderBrowser.RootFolder = System.Environment.SpecialFolder.DesktopDirectory
+        FolderBrowser.RootFolder = System.Environment.SpecialFolder.MyComputer
         FolderBrowser.SelectedPath = LogDir.Text
         If FolderBrowser.ShowDialog = Windows.Forms.DialogResult.OK Then
             LogDir.Text = FolderBrowser.SelectedPath

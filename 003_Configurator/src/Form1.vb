@@ -19,10 +19,11 @@ Public Class Form1
     ''' <summary>
     ''' sc is opened by the name "miniFTPS", which is the DisplayName given at install, while scman
     ''' uses "miniFTPServS". The button only ever starts the service and does nothing in any other
-    ''' state.
+    ''' state. sc keeps the status it last read until Refresh.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
+        sc.Refresh()
         If sc.Status.Equals(ServiceProcess.ServiceControllerStatus.Stopped) Then
             sc.Start()
 
@@ -206,9 +207,8 @@ Public Class Form1
                     MsgBox("miniFTPS failed to start..See Application Eventlog for possible error condition")
                 End If
 
-                Me.Cursor = Cursors.Default
-
             End If
+            Me.Cursor = Cursors.Default
 
         Else
             ' Cancel brings the tray icon back as it was.
@@ -542,6 +542,7 @@ Public Class Form1
         scman.Retrieve()
 
         If laststatus <> scman.Status Then
+            Dim oldIcon As System.Drawing.Icon = NotifyIcon2.Icon
             Select Case scman.Status
                 Case ServiceStatus.Running
                     'notify icon
@@ -563,6 +564,7 @@ Public Class Form1
                     NotifyMenu.Items.Item(4).Enabled = True
 
             End Select
+            oldIcon.Dispose()
             laststatus = scman.Status
         End If
 

@@ -2,6 +2,8 @@
 ' implement here. Their host, the Windows service control manager, is the stand-in in
 ' stubs/SCMAnagerClass: as on Windows, a service is found by its name or its display name among
 ' the installed services under HKLM\SYSTEM\CurrentControlSet\Services, and handed on to SCClass.
+' As on Windows, Status is read once and kept until Refresh, and Start throws unless the service is
+' stopped.
 Imports Microsoft.Win32
 
 Public Enum ServiceControllerStatus
@@ -14,6 +16,7 @@ End Enum
 
 Public Class ServiceController
     Private ReadOnly name As String
+    Private known As ServiceControllerStatus
 
     Public Sub New(ByVal name As String)
         Me.name = name
@@ -21,12 +24,19 @@ Public Class ServiceController
 
     Public ReadOnly Property Status() As ServiceControllerStatus
         Get
-            Return CType(Find().Status, ServiceControllerStatus)
+            If known = 0 Then known = CType(Find().Status, ServiceControllerStatus)
+            Return known
         End Get
     End Property
 
+    Public Sub Refresh()
+        known = 0
+    End Sub
+
     Public Sub Start()
-        Find().Start()
+        Dim service As SCMAnagerClass.SCClass = Find()
+        If service.Status <> SCMAnagerClass.ServiceStatus.Stopped Then Throw New InvalidOperationException("Cannot start service " & name & " on computer '.'.")
+        service.Start()
     End Sub
 
     ' The installed service whose key or DisplayName is name; none throws, as on Windows.

@@ -93,6 +93,10 @@ Public Class ConfiguratorTests
 
         form.Button1.PerformClick()
         Assert.Equal("A", Fetch(port))
+
+        ' A second click sees the service running and leaves it be.
+        form.Button1.PerformClick()
+        Assert.Equal("A", Fetch(port))
     End Sub
 
     <Fact>
@@ -124,6 +128,8 @@ Public Class ConfiguratorTests
 
         Answer(Sub() form.ExitToolStripMenuItem.PerformClick())
         Assert.Equal(ServiceStatus.Stopped, New SCClass("miniFTPServS").Status)
+        ' Takes the quit message that Exit posts, which would end the next test's dialogs at once.
+        Application.DoEvents()
     End Sub
 
     <Fact>
@@ -183,6 +189,54 @@ Public Class ConfiguratorTests
         Assert.Equal(c.r("ServerCertIssuedBy"), back.r("ServerCertIssuedBy"))
         c.Dispose()
         back.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ARowThatFailsToLoadIsShownAndNotSavedOver()
+        Dim original As String = IO.File.ReadAllText(Folder & "runtime.xml")
+        Answer(Sub() form.Show())
+        Try
+            For Each broken As Action(Of DataRow) In {Sub(row) row("Logdir") = DBNull.Value, Sub(row) row("AuthenticationLevel") = "7"}
+                IO.File.WriteAllText(Folder & "runtime.xml", original)
+                Dim dt As DataTable = form.LoadConfig()
+                broken(dt.Rows(0))
+                dt.WriteXml(Folder & "runtime.xml")
+                Dim saved As String = IO.File.ReadAllText(Folder & "runtime.xml")
+
+                Assert.Single(Answer(Sub() Items(1).PerformClick(), Sub(c)
+                                                                        c.OK_Button.PerformClick()
+                                                                        c.Cancel_Button.PerformClick()
+                                                                    End Sub))
+                Assert.Equal(saved, IO.File.ReadAllText(Folder & "runtime.xml"))
+            Next
+        Finally
+            IO.File.WriteAllText(Folder & "runtime.xml", original)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BrowseReachesFoldersOutsideTheDesktop()
+        Dim home As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Dim c As New Config
+        c.r = form.LoadConfig().Rows(0)
+        c.Show()
+        For Each browse As Button In {c.RootButton, c.LogButton}
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Browse For Folder")
+                                       If dialog Is Nothing Then Return
+                                       timer.Stop()
+                                       Dim tree As TreeView = dialog.Controls.OfType(Of TreeView).First()
+                                       tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = "Personal")
+                                       dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                   End Sub
+            timer.Start()
+            browse.PerformClick()
+            timer.Dispose()
+        Next
+        Assert.Equal(home, c.Rootdir.Text)
+        Assert.Equal(home, c.LogDir.Text)
+        c.Dispose()
     End Sub
 
     <Fact>

@@ -90,16 +90,17 @@ Module Fixture
 
     ''' <summary>
     ''' Runs click; each message box it shows is closed and its text returned, and a Config dialog
-    ''' it shows is handed to answer.
+    ''' it shows is handed to answer once no message box is open over it.
     ''' </summary>
     Function Answer(ByVal click As Action, Optional ByVal answerConfig As Action(Of Configurator.Config) = Nothing) As List(Of String)
         Dim said As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).OrderBy(Function(x) x.GetType().Name <> "MessageBoxForm").ToList()
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            said.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                                            f.Close()
+                                           Return
                                        ElseIf TypeOf f Is Configurator.Config AndAlso f.Visible AndAlso answerConfig IsNot Nothing Then
                                            Dim handler As Action(Of Configurator.Config) = answerConfig
                                            answerConfig = Nothing
