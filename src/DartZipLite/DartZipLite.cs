@@ -11,7 +11,7 @@ namespace DartZipLite
     // and that it was NOT created from a .NET assembly.
     [ComImport]
     [Guid("88301935-2AF9-40DE-B92B-66BC1DE4735F")]
-    [TypeLibType(((System.Int16)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface IZipLite
     {
         #region IZipLite Members
@@ -30,7 +30,7 @@ namespace DartZipLite
 
     [ComImport]
     [Guid("0C1F87AD-AE62-11D3-911C-00105A17B608")]
-    [TypeLibType(((System.Int16)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface IDartStream
     {
         #region IDartStream Members
@@ -47,44 +47,44 @@ namespace DartZipLite
         [return: MarshalAs(UnmanagedType.Struct)]
         object ReadBytes([In] [Optional] int Count);
         [DispId(97)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void SyncWrite([In] ref byte pcbuffer, [In] int lbufferlength);
         [DispId(98)]
         [MethodImpl(MethodImplOptions.InternalCall)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void AsyncRead([In] ref byte pcbuffer, [In] int lbufferlength, [MarshalAs(UnmanagedType.Interface), In] ref DartStream handle);
         [DispId(99)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void AsyncWrite([In] ref byte pcbuffer, [In] int lbufferlength);
         [DispId(100)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void MemoryRead([In] ref byte pcbuffer, [In] int lbufferlength);
         [DispId(101)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void MemoryWrite([In] ref byte pcbuffer, [In] int lbufferlength);
         [DispId(102)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void CRead([In] ref byte pcbuffer, [In] int lbufferlength, [MarshalAs(UnmanagedType.Interface), In] ref DartStream handle, [In] [Optional] bool Wait);
         [DispId(103)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void CWrite([In] ref byte pcbuffer, [In] int lbufferlength);
         [DispId(104)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void put_FileNameEx([In] [MarshalAs(UnmanagedType.BStr)] string newVal);
         [DispId(105)]
-        [TypeLibFunc(((short)64))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         int get_SizeEx();
         #endregion
     }
 
     [ComImport]
     [Guid("8243AD9B-A8D4-474D-9C44-CE20C67D4662")]
-    [TypeLibType(((System.Int16)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [DefaultMember("Item")]
     public interface IDartStreams : System.Collections.IEnumerable
     {
         #region IDartStreams Members
-        [TypeLibFunc(((System.Int16)(1)))]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted)]
         [DispId(-4)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new   System.Collections.IEnumerator GetEnumerator();
@@ -103,11 +103,11 @@ namespace DartZipLite
 
     [ComImport]
     [Guid("E9D55101-9683-11D2-BA68-0040053687FE")]
-    [TypeLibType(((System.Int16)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface IDartStrings : System.Collections.IEnumerable
     {
         #region IDartStrings Members
-        [TypeLibFunc(((System.Int16)(1)))]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted)]
         [DispId(-4)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new System.Collections.IEnumerator GetEnumerator();
@@ -186,7 +186,7 @@ namespace DartZipLite
 
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("0C1F87AE-AE62-11D3-911C-00105A17B608")]
-    [TypeLibType((short)2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ComImport]
     public class DartStreamClass : IDartStream, DartStream
     {
@@ -213,47 +213,47 @@ namespace DartZipLite
         public virtual extern object ReadBytes([In] [Optional] int Count);
 
         [DispId(97)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void SyncWrite([In] ref byte pcbuffer, [In] int lbufferlength);
 
         [DispId(98)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void AsyncRead([In] ref byte pcbuffer, [In] int lbufferlength, [In, MarshalAs(UnmanagedType.Interface)] ref DartStream handle);
 
         [DispId(99)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void AsyncWrite([In] ref byte pcbuffer, [In] int lbufferlength);
 
         [DispId(100)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void MemoryRead([In] ref byte pcbuffer, [In] int lbufferlength);
 
         [DispId(101)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void MemoryWrite([In] ref byte pcbuffer, [In] int lbufferlength);
 
         [DispId(102)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void CRead([In] ref byte pcbuffer, [In] int lbufferlength, [In, MarshalAs(UnmanagedType.Interface)] ref DartStream handle, [In, Optional] bool Wait);
 
         [DispId(103)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void CWrite([In] ref byte pcbuffer, [In] int lbufferlength);
 
         [DispId(104)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void put_FileNameEx([In] [MarshalAs(UnmanagedType.BStr)] string newVal);
 
         [DispId(105)]
-        [TypeLibFunc(((System.Int16)(64)))]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern int get_SizeEx();
     }
@@ -261,20 +261,20 @@ namespace DartZipLite
     [CoClass(typeof(DartStreamsClass))]
     [ComImport]
     [Guid("8243AD9B-A8D4-474D-9C44-CE20C67D4662")]
-    [TypeLibType((short)4160)]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [DefaultMember("Item")]
     public interface DartStreams : IDartStreams
     {
     }
 
     [Guid("B22FE43C-D1E8-432A-A862-9F83D5F04732")]
-    [TypeLibType((short)2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ClassInterface(ClassInterfaceType.None)]
     [DefaultMember("Item")]
     [ComImport]
     public class DartStreamsClass : IDartStreams, DartStreams, IEnumerable
     {
-        [TypeLibFunc(((System.Int16)(1)))]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted)]
         [DispId(-4)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
@@ -302,18 +302,18 @@ namespace DartZipLite
     [CoClass(typeof(DartStringsClass))]
     [ComImport]
     [Guid("E9D55101-9683-11D2-BA68-0040053687FE")]
-    [TypeLibType((short)0x1040)]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface DartStrings : IDartStrings
     {
     }
 
     [Guid("E9D55102-9683-11D2-BA68-0040053687FE")]
     [ClassInterface(ClassInterfaceType.None)]
-    [TypeLibType((short)2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ComImport]
     public class DartStringsClass : IDartStrings, DartStrings, IEnumerable
     {
-        [TypeLibFunc(((System.Int16)(1)))]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted)]
         [DispId(-4)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]

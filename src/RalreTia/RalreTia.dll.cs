@@ -227,17 +227,17 @@ namespace RalreTia
         void Store([MarshalAs(UnmanagedType.Interface)] IRequest Request, [MarshalAs(UnmanagedType.Interface)] IResponse Response, bool Unique);
         [PreserveSig]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x13)]
+        [DispId(19)]
         void StructureMount([MarshalAs(UnmanagedType.Interface)] IRequest Request, [MarshalAs(UnmanagedType.Interface)] IResponse Response);
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(20)]
         [PreserveSig]
         void Append([MarshalAs(UnmanagedType.Interface)] IRequest Request, [MarshalAs(UnmanagedType.Interface)] IResponse Response);
-        [DispId(0x15)]
+        [DispId(21)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [PreserveSig]
         void Error([MarshalAs(UnmanagedType.Interface)] ISession Session, ErrorConstants Number, [MarshalAs(UnmanagedType.BStr)] string Description);
-        [DispId(0x16)]
+        [DispId(22)]
         [PreserveSig]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void Authenticate([In, MarshalAs(UnmanagedType.Interface)] ISecureTcp Child, [In, MarshalAs(UnmanagedType.Interface)] Certificate RemoteCertificate, [In] bool TrustedRoot, [In] bool ValidDate, [In] bool ValidSignature, [In, Out] ref bool Valid);
