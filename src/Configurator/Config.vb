@@ -144,16 +144,13 @@ Public Class Config
     Public Sub LoadCert()
         Try
             Dim cert As Certificate
-            Dim certlist As New CertificateList
-            Dim count As Long
             Dim i As Integer
             Dim store As New CertificateStoreClass
             store.Name = "MY"
-            store.Location = CType(1, StoreLocationConstants)
+            store.Location = StoreLocationConstants.locationCurrentUser
             store.Refresh()
-            count = store.Certificates.Count
             ' The placeholder has no "=", so choosing it leaves the stored certificate unchanged.
-            If count = 0 Then
+            If store.Certificates.Count = 0 Then
                 ServerCert.Items.Add("No Certificates in Store")
                 Return
             End If
@@ -196,7 +193,7 @@ Public Class Config
     End Sub
 
 
-    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iis.CheckedChanged
+    Private Sub iis_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iis.CheckedChanged
 
     End Sub
 
