@@ -230,9 +230,9 @@ Public Class Form1
         ' "C:\a\b\" gives "C:\a\b\". A value with no backslash makes Substring throw.
         Dim index As Integer = strinidir.LastIndexOf("\")
 
-        Dim seckey As String = strinidir.Substring(0, index)
-        If Not seckey.EndsWith("\") Then seckey = seckey & "\"
-        installpath = seckey
+        Dim folder As String = strinidir.Substring(0, index)
+        If Not folder.EndsWith("\") Then folder = folder & "\"
+        installpath = folder
 
 
         ' Columns are added untyped, so every value is stored as a string. Items 0-18 are set by
@@ -324,8 +324,8 @@ Public Class Form1
         End If
 
         ' Overwrites both files on every save.
-        dt.WriteXmlSchema(seckey & "runtime.xls")
-        dt.WriteXml(seckey & "runtime.xml")
+        dt.WriteXmlSchema(folder & "runtime.xls")
+        dt.WriteXml(folder & "runtime.xml")
 
     End Sub
 
@@ -339,13 +339,13 @@ Public Class Form1
         ' are not found.
         Dim index As Integer = strinidir.LastIndexOf("\")
 
-        Dim seckey As String = strinidir.Substring(0, index)
-        If Not seckey.EndsWith("\") Then seckey = seckey & "\"
-        installpath = seckey
+        Dim folder As String = strinidir.Substring(0, index)
+        If Not folder.EndsWith("\") Then folder = folder & "\"
+        installpath = folder
 
 
-        dt.ReadXmlSchema(seckey & "runtime.xls")
-        dt.ReadXml(seckey & "runtime.xml")
+        dt.ReadXmlSchema(folder & "runtime.xls")
+        dt.ReadXml(folder & "runtime.xml")
 
         Return dt
     End Function
