@@ -1,7 +1,7 @@
 Imports Configurator
 Imports SCMAnagerClass
 
-' The tray program's jobs through Form1 and Config, as the program joins them.
+' What the tray program does, through Form1 and Config as the program joins them.
 Public Class ConfiguratorTests
     Implements IDisposable
 
